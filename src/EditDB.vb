@@ -122,48 +122,48 @@ processing_done:
             MsgBox("Changes to the database will not be reflected in the current estimate.")
         End If
         If editFH.ShowDialog = DialogResult.OK Then
-            ' Each rate is checked on its own. A rejected value keeps its old rate while the other
-            ' fields are still applied.
+            ' Each rate is checked on its own. An emptied box sets the rate to 0; a rejected value
+            ' keeps its old rate while the other fields are still applied.
             If (editFH.tbRate.Text = "") OrElse IsNumeric(editFH.tbRate.Text) Then
-                anesthesiaHourlyRate = CType(editFH.tbRate.Text, Decimal)
+                anesthesiaHourlyRate = If(editFH.tbRate.Text = "", 0D, CType(editFH.tbRate.Text, Decimal))
                 DBModified = True
             Else
                 MsgBox("Anesthesia Hourly Rate must be numeric.")
             End If
 
             If (editFH.tbSurgeonHourly.Text = "") OrElse IsNumeric(editFH.tbSurgeonHourly.Text) Then
-                surgeonHourlyRate = CType(editFH.tbSurgeonHourly.Text, Decimal)
+                surgeonHourlyRate = If(editFH.tbSurgeonHourly.Text = "", 0D, CType(editFH.tbSurgeonHourly.Text, Decimal))
                 DBModified = True
             Else
                 MsgBox("Surgeon Hourly Rate must be numeric.")
             End If
 
             If (editFH.tbSurgicalCenter1st.Text = "") OrElse IsNumeric(editFH.tbSurgicalCenter1st.Text) Then
-                surgicalCenter1st = CType(editFH.tbSurgicalCenter1st.Text, Decimal)
+                surgicalCenter1st = If(editFH.tbSurgicalCenter1st.Text = "", 0D, CType(editFH.tbSurgicalCenter1st.Text, Decimal))
                 DBModified = True
             Else
                 MsgBox("Surgical Center rate must be numeric.")
             End If
 
             If (editFH.tbSurgicalCenterAddl.Text = "") OrElse IsNumeric(editFH.tbSurgicalCenterAddl.Text) Then
-                surgicalCenterAddl = CType(editFH.tbSurgicalCenterAddl.Text, Decimal)
+                surgicalCenterAddl = If(editFH.tbSurgicalCenterAddl.Text = "", 0D, CType(editFH.tbSurgicalCenterAddl.Text, Decimal))
                 DBModified = True
             Else
                 MsgBox("Surgical Center rate must be numeric.")
             End If
 
             If (editFH.tbAnesthesiaFixedCost.Text = "") OrElse IsNumeric(editFH.tbAnesthesiaFixedCost.Text) Then
-                anesthesiaFixedCost = CType(editFH.tbAnesthesiaFixedCost.Text, Decimal)
+                anesthesiaFixedCost = If(editFH.tbAnesthesiaFixedCost.Text = "", 0D, CType(editFH.tbAnesthesiaFixedCost.Text, Decimal))
                 DBModified = True
             Else
                 MsgBox("Anesthesia fixed cost must be numeric.")
             End If
 
             If (editFH.tbOvernight.Text = "") OrElse IsNumeric(editFH.tbOvernight.Text) Then
-                overnightRate = CType(editFH.tbOvernight.Text, Decimal)
+                overnightRate = If(editFH.tbOvernight.Text = "", 0D, CType(editFH.tbOvernight.Text, Decimal))
                 DBModified = True
             Else
-                MsgBox("Anesthesia fixed cost must be numeric.")
+                MsgBox("Overnight rate must be numeric.")
             End If
         End If
     End Sub
@@ -201,7 +201,8 @@ processing_done:
             End If
             SaveSetting("LastDir", System.IO.Path.GetDirectoryName(ofd.FileName))
             dbName = ofd.FileName
-            WriteDatabase(True, False)
+            ' The new file has no update level to compare yet, so the level check is skipped.
+            WriteDatabase(True, True)
             SaveSetting("DBName", ofd.FileName)
             Me.Text = "Patient Evaluator " & System.IO.Path.GetFileNameWithoutExtension(dbName)
             ' The OK result lets FormClosed write the raised update level.

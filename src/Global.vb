@@ -196,6 +196,7 @@ Module [Global]
             sw = New System.IO.StreamWriter(dbName)
             sw.WriteLine(dbVersion)
             sw.WriteLine(CDec(0))
+            WriteDBSettings(sw)
             sw.WriteLine(miscFeeHeader)
             sw.WriteLine(procedureHeader)
             sw.WriteLine(endHeader)
@@ -444,6 +445,38 @@ cont:
         End If
         Return True
     End Function
+    ' Writes what a version 10 database holds between its update level and its misc fees: the
+    ' print settings, the three texts and the rates. Each text stays on one line; Mono's RTF
+    ' breaks lines with a bare LF as well as CRLF.
+    Friend Sub WriteDBSettings(ByVal sw As IO.StreamWriter)
+        Dim tstr As String
+
+        If defaultPrintFormat = "" Then
+            sw.WriteLine("Procedure Rollup")
+        Else
+            sw.WriteLine(defaultPrintFormat)
+        End If
+        sw.WriteLine(leftMargin & "," & rightMargin & "," & topMargin & "," & bottomMargin)
+        If defaultDateFormat = "" Then
+            sw.WriteLine("dddd M/d/yyyy")
+        Else
+            sw.WriteLine(defaultDateFormat)
+        End If
+        sw.WriteLine(printFont.FontFamily.Name)
+        sw.WriteLine(printFont.Size)
+        tstr = headerText.Replace(vbCrLf, ChrW(12)).Replace(vbLf, ChrW(12))
+        sw.WriteLine(tstr)
+        tstr = preBoilerText.Replace(vbCrLf, ChrW(12)).Replace(vbLf, ChrW(12))
+        sw.WriteLine(tstr)
+        tstr = postBoilerText.Replace(vbCrLf, ChrW(12)).Replace(vbLf, ChrW(12))
+        sw.WriteLine(tstr)
+        sw.WriteLine(surgeonHourlyRate)
+        sw.WriteLine(surgicalCenter1st)
+        sw.WriteLine(surgicalCenterAddl)
+        sw.WriteLine(anesthesiaHourlyRate)
+        sw.WriteLine(anesthesiaFixedCost)
+        sw.WriteLine(overnightRate)
+    End Sub
     Friend Function WriteDatabase(ByVal Force As Boolean, Optional skipLevelCheck As Boolean = False) As Boolean
         Dim retry As Boolean
         Dim sw As System.IO.StreamWriter = Nothing
@@ -485,31 +518,7 @@ cont:
             sw.WriteLine(dbVersion)
             updateLevel += 1
             sw.WriteLine(updateLevel)
-            If defaultPrintFormat = "" Then
-                sw.WriteLine("Procedure Rollup")
-            Else
-                sw.WriteLine(defaultPrintFormat)
-            End If
-            sw.WriteLine(leftMargin & "," & rightMargin & "," & topMargin & "," & bottomMargin)
-            If defaultDateFormat = "" Then
-                sw.WriteLine("dddd M/d/yyyy")
-            Else
-                sw.WriteLine(defaultDateFormat)
-            End If
-            sw.WriteLine(printFont.FontFamily.Name)
-            sw.WriteLine(printFont.Size)
-            tstr = headerText.Replace(vbCrLf, ChrW(12))
-            sw.WriteLine(tstr)
-            tstr = preBoilerText.Replace(vbCrLf, ChrW(12))
-            sw.WriteLine(tstr)
-            tstr = postBoilerText.Replace(vbCrLf, ChrW(12))
-            sw.WriteLine(tstr)
-            sw.WriteLine(surgeonHourlyRate)
-            sw.WriteLine(surgicalCenter1st)
-            sw.WriteLine(surgicalCenterAddl)
-            sw.WriteLine(anesthesiaHourlyRate)
-            sw.WriteLine(anesthesiaFixedCost)
-            sw.WriteLine(overnightRate)
+            WriteDBSettings(sw)
             sw.WriteLine(miscFeeHeader)
             Dim mf As MiscFee
             For Each mf In miscFees
@@ -594,6 +603,7 @@ cont:
                     p.surgeonFee = CDec(ss(5))
                     p.hourly = False
                     selectedProcedures.Add(p, p.name)
+                    mainForm.lbProcedures.Items(mainForm.lbProcedures.Items.IndexOf(p)) = p
                     mainForm.lbProcedures.SelectedItems.Add(p)
                 Else
                     MsgBox("Saved estimate contains procedure " & tstr & " which no longer exists.")
@@ -728,6 +738,13 @@ cont:
             mainForm.mnuPrintDetailed.Enabled = b
             mainForm.mnuPrintPreview.Enabled = b
             mainForm.mnuPrintDetailedMenu.Enabled = b
+            ' A user who registers while the program runs gets back what the branch below turned off.
+            mainForm.mnuPrint.Enabled = b
+            mainForm.mnuQuickPrint.Enabled = b
+            mainForm.mnuPrintDB.Enabled = b
+            mainForm.mnuQuickPrintDB.Enabled = b
+            mainForm.mnuQuickPrintDetailed.Enabled = b
+            mainForm.mnuEmail.Enabled = b
         Else
             mainForm.mnuPrint.Enabled = False
             mainForm.mnuQuickPrint.Enabled = False
@@ -735,6 +752,7 @@ cont:
             mainForm.mnuQuickPrintDB.Enabled = False
             mainForm.mnuPrintDetailed.Enabled = False
             mainForm.mnuQuickPrintDetailed.Enabled = False
+            mainForm.mnuEmail.Enabled = False
             mainForm.mnuPrintPreview.Enabled = b
         End If
     End Sub

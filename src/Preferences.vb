@@ -147,12 +147,12 @@ Public Class Preferences
 
 
     ''' <summary>
-    ''' AndAlso binds tighter than OrElse. So this returns False for non-empty, non-numeric text, or
-    ''' for a value above 300, which is 3 inches in hundredths.
+    ''' An empty box passes. Otherwise this returns False for non-numeric text, or for a value
+    ''' above 300, which is 3 inches in hundredths.
     ''' </summary>
     Private Function CheckMargin(ByVal tb As TextBox) As Boolean
-        If (tb.Text <> "") AndAlso Not IsNumeric(tb.Text) _
-                OrElse CDec(tb.Text) > 300 Then
+        If (tb.Text <> "") AndAlso (Not IsNumeric(tb.Text) _
+                OrElse CDec(tb.Text) > 300) Then
             Return False
         End If
         Return True

@@ -1,0 +1,141 @@
+''' <summary>
+''' What the tests share: a cost database file of their own, the main window started as the
+''' program starts it, and answers for the modal windows that a job opens.
+''' </summary>
+Public MustInherit Class WindowTest
+    Implements IDisposable
+
+    Protected ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "daldania-tests")
+    Protected Shared ReadOnly Today As String = DateTime.Now.ToString
+
+    ' Every test starts unregistered, with no unsaved change and no setting left by another.
+    Protected Sub New()
+        IO.Directory.CreateDirectory(Dir)
+        registeredUser = False
+        userName = Nothing
+        DBModified = False
+        formLoaded = False
+        fenlevelCenter = False
+        selectedProcedures = New Collection
+        selectedMiscFees = New Collection
+        For Each name As String In {"DBName", "UserName", "RegKey", "SMTPServer", "PDFPrinter", "PDFFileName", _
+                                    "MailUsername", "MailPassword", "FromAddress"}
+            SaveSetting(name, "")
+        Next
+        SaveSetting("lastCheck", Today)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DBModified = False
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
+            f.Close()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Writes a version 10 cost database. Fields are joined by "|": a misc fee is name, fee,
+    ''' hourly, type, necessary; a procedure is name, surgeon's fee, OR primary, OR secondary,
+    ''' hours of anesthesia, nights, misc fees (joined by ";"). Rates: surgeon, center 1st,
+    ''' center additional, anesthesia hourly, anesthesia fixed, night.
+    ''' </summary>
+    Protected Function WriteDB(ByVal name As String, ByVal misc() As String, ByVal procs() As String, _
+                               Optional ByVal rates As String = "250|0|0|300|150|600", _
+                               Optional ByVal margins As String = "50,50,50,50", Optional ByVal version As String = "10") As String
+        Dim fn As String = IO.Path.Combine(Dir, name)
+        Dim lines As New List(Of String) From {version, "0", "Procedure Rollup", margins, "M/d/yyyy", "Arial", "12", _
+            "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil Arial;}}\pard\qc Dr. Example Surgery\par}", _
+            "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil Arial;}}\pard Your estimate follows.\par}", _
+            "{\rtf1\ansi\deff0{\fonttbl{\f0\fnil Arial;}}\pard Thank you.\par}"}
+        lines.AddRange(rates.Split("|"c))
+        lines.Add("<Misc Fees>")
+        lines.AddRange(misc.Select(Function(s) s.Replace("|", ChrW(12))))
+        lines.Add("<Procedures>")
+        lines.AddRange(procs.Select(Function(s) s.Replace("|", ChrW(12)).Replace(";", ChrW(11))))
+        lines.Add("<End>")
+        IO.File.WriteAllLines(fn, lines)
+        Return fn
+    End Function
+
+    ' The clinic of the issues: fees need a registered user, so the test registers first.
+    Protected Function ClinicDB() As String
+        registeredUser = True
+        Return WriteDB("clinic.db", {"Brace|120|False|0|False", "Implant|900|False|0|True"}, _
+                       {"Knee scope|1500|800|400|2|1|Brace", "Hand|-1|300|300|1|0|"})
+    End Function
+
+    ' Starts the main window as the program does, on the database db.
+    Protected Function StartMain(ByVal db As String) As mainForm
+        Dim f As mainForm = My.MyProject.Forms.mainForm
+
+        SaveSetting("DBName", db)
+        f.Show()
+        Return f
+    End Function
+
+    Protected Shared Function Names(ByVal items As IEnumerable) As String()
+        Return items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
+    End Function
+
+    ' Selects the list items named, as a click on each does.
+    Protected Shared Sub Pick(ByVal lb As ListBox, ByVal ParamArray names() As String)
+        For Each n As String In names
+            lb.SetSelected(Array.IndexOf(WindowTest.Names(lb.Items), n), True)
+        Next
+    End Sub
+End Class
+
+''' <summary>
+''' Answers the modal windows that open while it lives, in turn: each reply gets the window;
+''' a window whose reply is Nothing, or that has none left, is closed. Message boxes' texts are kept in Messages.
+''' </summary>
+Friend Class Answers
+    Implements IDisposable
+
+    Friend ReadOnly Messages As New List(Of String)
+    Friend ReadOnly Windows As New List(Of String)
+    Private ReadOnly replies As New Queue(Of Action(Of Form))
+    Private ReadOnly seen As New HashSet(Of Form)
+    Private WithEvents timer As New Timer With {.Interval = 50}
+
+    Friend Sub New(ByVal ParamArray replies() As Action(Of Form))
+        For Each r As Action(Of Form) In replies
+            Me.replies.Enqueue(r)
+        Next
+        timer.Start()
+    End Sub
+
+    Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
+        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Modal AndAlso o.Visible)
+        If f Is Nothing OrElse seen.Contains(f) Then Return
+        seen.Add(f)
+        Windows.Add(f.GetType.Name)
+        Dim text = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(f)))
+        Dim reply As Action(Of Form) = If(replies.Count > 0, replies.Dequeue(), Nothing)
+        If reply Is Nothing Then
+            f.Close()
+        Else
+            reply(f)
+        End If
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Stop()
+    End Sub
+
+    ' Replies: a message box's OK or Yes, a file dialog's name, a form's button.
+    Friend Shared ReadOnly OK As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.OK
+    Friend Shared ReadOnly Yes As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Yes
+    Friend Shared ReadOnly No As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.No
+
+    Friend Shared Function FileName(ByVal path As String) As Action(Of Form)
+        Return Sub(f)
+                   AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   CType(f.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
+
+    Friend Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k}.Concat(AllControls(k)))
+    End Function
+End Class
