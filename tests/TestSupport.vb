@@ -8,6 +8,9 @@ Public MustInherit Class WindowTest
     Protected ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "daldania-tests")
     Protected Shared ReadOnly Today As String = DateTime.Now.ToString
 
+    ' Closes, and so fails the test on, a modal window that the test does not answer itself.
+    Private ReadOnly unanswered As New Answers()
+
     ' Every test starts unregistered, with no unsaved change and no setting left by another.
     Protected Sub New()
         IO.Directory.CreateDirectory(Dir)
@@ -30,6 +33,8 @@ Public MustInherit Class WindowTest
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
             f.Close()
         Next
+        unanswered.Dispose()
+        Assert.Equal(New String() {}, unanswered.Messages.Concat(unanswered.Windows))
     End Sub
 
     ''' <summary>
@@ -96,31 +101,34 @@ Friend Class Answers
     Private ReadOnly replies As New Queue(Of Action(Of Form))
     Private ReadOnly seen As New HashSet(Of Form)
     Private WithEvents timer As New Timer With {.Interval = 50}
+    ' The newest Answers answers; the one before it takes over again when it is disposed.
+    Private Shared active As Answers
+    Private ReadOnly previous As Answers
 
     Friend Sub New(ByVal ParamArray replies() As Action(Of Form))
         For Each r As Action(Of Form) In replies
             Me.replies.Enqueue(r)
         Next
+        previous = active
+        active = Me
         timer.Start()
     End Sub
 
     Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
         Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Modal AndAlso o.Visible)
-        If f Is Nothing OrElse seen.Contains(f) Then Return
+        If active IsNot Me OrElse f Is Nothing OrElse seen.Contains(f) Then Return
         seen.Add(f)
         Windows.Add(f.GetType.Name)
         Dim text = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(f)))
         Dim reply As Action(Of Form) = If(replies.Count > 0, replies.Dequeue(), Nothing)
-        If reply Is Nothing Then
-            f.Close()
-        Else
-            reply(f)
-        End If
+        ' The reply runs from the message loop, so a window it opens does not stop this timer.
+        f.BeginInvoke(If(reply, Sub(w As Form) w.Close()), f)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Stop()
+        active = previous
     End Sub
 
     ' Replies: a message box's OK or Yes, a file dialog's name, a form's button.
