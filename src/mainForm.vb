@@ -146,13 +146,15 @@ Public Class mainForm
         End If
     End Sub
 
-    ' Puts item in the place of the list entry of the same name, which stays selected.
+    ' Puts item in the place of the list entry of the same name, keeping its selection.
     Private Sub ReplaceItem(ByVal lb As ListBox, ByVal item As Object)
         Dim i As Integer = lb.Items.IndexOf(item)
+        Dim selected As Boolean
 
         If i <> -1 Then
+            selected = lb.GetSelected(i)
             lb.Items(i) = item
-            lb.SetSelected(i, True)
+            lb.SetSelected(i, selected)
         End If
     End Sub
 

@@ -126,9 +126,14 @@ Friend Class Answers
         f.BeginInvoke(If(reply, Sub(w As Form) w.Close()), f)
     End Sub
 
+    ' The windows answered are disposed here: under Mono a form left to its finalizer after the
+    ' window that owns it has closed throws on the finalizer thread and ends the test run.
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Stop()
         active = previous
+        For Each f As Form In seen
+            f.Dispose()
+        Next
     End Sub
 
     ' Replies: a message box's OK or Yes, a file dialog's name, a form's button.
