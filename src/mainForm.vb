@@ -362,22 +362,51 @@ Public Class mainForm
 #End Region
 
 #Region "Printing"
-    Private Sub pd_BeginPrint(ByVal sender As Object, ByVal e As Printing.PrintEventArgs) Handles pdEstimate.BeginPrint, pdDatabase.BeginPrint
-        Dim ps As Printing.PageSettings = CType(sender, Printing.PrintDocument).DefaultPageSettings
+    ' Mono's printer graphics place text in points whatever the page unit, and draw no text in a
+    ' layout rectangle unless the unit is points. On a printer there the page is drawn in points
+    ' scaled from hundredths of an inch, with the print fonts enlarged as much as the scale
+    ' shrinks them; these are the fonts to give back when the job ends.
+    Private monoPrintFonts() As Font
 
-        ps.Margins = New Printing.Margins(leftMargin, rightMargin, topMargin, bottomMargin)
+    Private Sub pd_BeginPrint(ByVal sender As Object, ByVal e As Printing.PrintEventArgs) Handles pdEstimate.BeginPrint, pdDatabase.BeginPrint
+        Dim doc As Printing.PrintDocument = sender
+
+        doc.DefaultPageSettings.Margins = New Printing.Margins(leftMargin, rightMargin, topMargin, bottomMargin)
         ' The database's columns reach past a portrait page.
-        ps.Landscape = sender Is pdDatabase
+        doc.DefaultPageSettings.Landscape = doc Is pdDatabase
         printState = 0
         dbSub = 0
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not doc.PrintController.IsPreview Then
+            monoPrintFonts = {printFont, boldFont}
+            printFont = New Font(printFont.FontFamily, printFont.Size / 0.72F, printFont.Style)
+            boldFont = New Font(boldFont.FontFamily, boldFont.Size / 0.72F, boldFont.Style)
+        End If
+    End Sub
+
+    Private Sub pd_EndPrint(ByVal sender As Object, ByVal e As Printing.PrintEventArgs) Handles pdEstimate.EndPrint, pdDatabase.EndPrint
+        If monoPrintFonts IsNot Nothing Then
+            printFont = monoPrintFonts(0)
+            boldFont = monoPrintFonts(1)
+            monoPrintFonts = Nothing
+        End If
+    End Sub
+
+    ' Hands the page to the Write functions, from its top margin.
+    Private Sub StartPage(ByVal e As Printing.PrintPageEventArgs)
+        ev = e
+        yPos = e.MarginBounds.Top
+        If monoPrintFonts IsNot Nothing Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(0.72F, 0.72F)
+        End If
     End Sub
 
     Private Sub pdEstimate_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles pdEstimate.PrintPage
-        Dim lineheight As Single = printFont.GetHeight(e.Graphics)
+        Dim lineheight As Single
         Dim s As String
 
-        ev = e
-        yPos = e.MarginBounds.Top
+        StartPage(e)
+        lineheight = printFont.GetHeight(e.Graphics)
         For Each s In PlainText(headerText).Split(vbLf)
             WriteStringCentered(s, printFont)
         Next
@@ -399,13 +428,13 @@ Public Class mainForm
     ' Prints every procedure under the headings of its columns, then the misc fees; printState
     ' and dbSub say where the next page goes on.
     Private Sub pdDatabase_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles pdDatabase.PrintPage
-        Dim lineheight As Single = printFont.GetHeight(e.Graphics)
+        Dim lineheight As Single
         Dim headings() As String = {"Surgeon", "OR Prim.", "OR Sec.", "Hours", "Nights"}
         Dim columns() As Integer = {400, 550, 650, 775, 900, 950}
         Dim mf As MiscFee
 
-        ev = e
-        yPos = e.MarginBounds.Top
+        StartPage(e)
+        lineheight = printFont.GetHeight(e.Graphics)
         If printState = 0 Then
             e.Graphics.DrawString("Procedure", printFont, Brushes.Black, e.MarginBounds.Left, yPos)
             For i As Integer = 0 To 4

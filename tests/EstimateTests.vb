@@ -1,32 +1,6 @@
 Public Class EstimateTests
     Inherits WindowTest
 
-    ' Knee scope (1500, OR 800 / 400, 2 h, 1 night, Brace) and Hand ("*" at 2 h of 250 = 500,
-    ' OR 300 / 300, 1 h), Implant 900 (necessary), 10 % off, Supplies 50.
-    Private Function PricedEstimate() As mainForm
-        Dim f As mainForm = StartMain(ClinicDB())
-
-        Using a As New Answers(Sub(w)
-                                   Dim h As MFHourly = w
-                                   h.tbHours.Text = "abc"
-                                   h.btnOK.PerformClick()
-                                   h.tbHours.Text = "2"
-                                   h.btnOK.PerformClick()
-                               End Sub, Nothing)
-            Pick(f.lbProcedures, "Knee scope", "Hand")
-            Assert.Equal({"Number of hours must be numeric."}, a.Messages)
-        End Using
-        Pick(f.lbMisc, "Implant")
-        f.lbDiscount.SelectedIndex = 2
-        f.tbAdditionalDesc1.Text = "Supplies"
-        f.tbAdditionalFee1.Text = "50"
-        Return f
-    End Function
-
-    Private Shared Function Totals(ByVal f As mainForm) As String()
-        Return {f.lblProcedures.Text, f.lblMisc.Text, f.lblOR.Text, f.lblAnethesia.Text, f.lblOvernight.Text, f.lblTotal.Text}
-    End Function
-
     <Fact>
     Public Sub PricingFollowsTheSelection()
         Dim f As mainForm = PricedEstimate()

@@ -68,6 +68,32 @@ Public MustInherit Class WindowTest
                        {"Knee scope|1500|800|400|2|1|Brace", "Hand|-1|300|300|1|0|"})
     End Function
 
+    ' Knee scope (1500, OR 800 / 400, 2 h, 1 night, Brace) and Hand ("*" at 2 h of 250 = 500,
+    ' OR 300 / 300, 1 h), Implant 900 (necessary), 10 % off, Supplies 50.
+    Protected Function PricedEstimate() As mainForm
+        Dim f As mainForm = StartMain(ClinicDB())
+
+        Using a As New Answers(Sub(w)
+                                   Dim h As MFHourly = w
+                                   h.tbHours.Text = "abc"
+                                   h.btnOK.PerformClick()
+                                   h.tbHours.Text = "2"
+                                   h.btnOK.PerformClick()
+                               End Sub, Nothing)
+            Pick(f.lbProcedures, "Knee scope", "Hand")
+            Assert.Equal({"Number of hours must be numeric."}, a.Messages)
+        End Using
+        Pick(f.lbMisc, "Implant")
+        f.lbDiscount.SelectedIndex = 2
+        f.tbAdditionalDesc1.Text = "Supplies"
+        f.tbAdditionalFee1.Text = "50"
+        Return f
+    End Function
+
+    Protected Shared Function Totals(ByVal f As mainForm) As String()
+        Return {f.lblProcedures.Text, f.lblMisc.Text, f.lblOR.Text, f.lblAnethesia.Text, f.lblOvernight.Text, f.lblTotal.Text}
+    End Function
+
     ' Starts the main window as the program does, on the database db.
     Protected Function StartMain(ByVal db As String) As mainForm
         Dim f As mainForm = My.MyProject.Forms.mainForm
@@ -79,6 +105,29 @@ Public MustInherit Class WindowTest
 
     Protected Shared Function Names(ByVal items As IEnumerable) As String()
         Return items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
+    End Function
+
+    ' Runs a program and gives back what it printed.
+    Protected Shared Function Run(ByVal program As String, ByVal args As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo(program, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim output As String = p.StandardOutput.ReadToEnd
+        p.WaitForExit()
+        Return output
+    End Function
+
+    ' Runs a print job and gives back the text of the PDF that the PDF printer makes of it, the
+    ' pages parted by form feeds.
+    Protected Shared Function Printed(ByVal job As Action) As String
+        Dim pdfDir As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        IO.Directory.CreateDirectory(pdfDir)
+        Dim before As New HashSet(Of String)(IO.Directory.GetFiles(pdfDir))
+        job()
+        For i As Integer = 1 To 300
+            Threading.Thread.Sleep(200)
+            Dim made As String = IO.Directory.GetFiles(pdfDir, "*.pdf").FirstOrDefault(Function(p) Not before.Contains(p))
+            If made IsNot Nothing AndAlso Run("lpstat", "-o").Trim = "" Then Return Run("pdftotext", "-layout """ & made & """ -")
+        Next
+        Throw New TimeoutException("The PDF printer made no file.")
     End Function
 
     ' Selects the list items named, as a click on each does.
