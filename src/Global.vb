@@ -824,6 +824,8 @@ cont:
             Dim objResponse As System.Net.WebResponse = objRequest.GetResponse
             Dim reader As New System.IO.StreamReader(objResponse.GetResponseStream())
             Result = reader.ReadToEnd.Trim
+            ' An open response holds one of the host's two connections, and InstallUpdates needs one.
+            objResponse.Close()
             regBase = Result.IndexOf("<Version>")
             If regBase <> -1 Then
                 regEnd = Result.IndexOf("</Version>")

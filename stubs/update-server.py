@@ -11,7 +11,7 @@ Anything else is 404.
 Usage: update-server.py PORT VERSION NOTES.rtf INSTALLER
 """
 import sys
-from http.server import BaseHTTPRequestHandler, HTTPServer
+from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
 from urllib.parse import parse_qs, urlsplit
 
 port, version, notes_file, installer_file = int(sys.argv[1]), sys.argv[2], sys.argv[3], sys.argv[4]
@@ -36,4 +36,4 @@ class Handler(BaseHTTPRequestHandler):
         self.wfile.write(body)
 
 
-HTTPServer(("127.0.0.1", port), Handler).serve_forever()
+ThreadingHTTPServer(("127.0.0.1", port), Handler).serve_forever()

@@ -125,7 +125,9 @@ Public MustInherit Class WindowTest
         For i As Integer = 1 To 300
             Threading.Thread.Sleep(200)
             Dim made As String = IO.Directory.GetFiles(pdfDir, "*.pdf").FirstOrDefault(Function(p) Not before.Contains(p))
-            If made IsNot Nothing AndAlso Run("lpstat", "-o").Trim = "" Then Return Run("pdftotext", "-layout """ & made & """ -")
+            ' A PDF still being written has no trailer yet, and pdftotext gives nothing.
+            Dim text As String = If(made Is Nothing, "", Run("pdftotext", "-layout """ & made & """ -"))
+            If text.Trim <> "" Then Return text
         Next
         Throw New TimeoutException("The PDF printer made no file.")
     End Function
