@@ -64,7 +64,7 @@ Public Class mainForm
                 If procedures.Contains(p.name) Then ReplaceItem(lbProcedures, procedures(p.name))
                 AddAnesthesia(p, -1)
                 For Each mf In New ArrayList(selectedMiscFees)
-                    If mf.procAdded AndAlso Array.IndexOf(p.miscFees.Split(ChrW(11)), mf.name) <> -1 Then
+                    If mf.procAdded AndAlso InStr(ChrW(11) & p.miscFees & ChrW(11), ChrW(11) & mf.name & ChrW(11)) > 0 Then
                         RemoveMiscFee(mf)
                     End If
                 Next
@@ -518,10 +518,13 @@ Public Class mainForm
 
     Private Sub mnuPrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPrintPreview.Click
         Dim ppd As New PrintPreviewDialog
+        Dim controller As Printing.PrintController = pdEstimate.PrintController
 
         printDetailedFormat = False
         ppd.Document = pdEstimate
         ppd.ShowDialog()
+        ' Mono's preview leaves its own controller on the document, and a print would go to it.
+        pdEstimate.PrintController = controller
     End Sub
 #End Region
 

@@ -153,6 +153,8 @@ Public Class PrintTests
         Assert.Equal(1, bounds.Count)
         Assert.Equal(New Point(50, 50), bounds(0).Location)
         Assert.True(yPos > 50 + 10 * printFont.GetHeight(100))
+        ' A print after the preview still goes to the printer.
+        Assert.Matches("Total +\$5,620", Printed(Sub() f.mnuQuickPrint.PerformClick()))
     End Sub
 
     <Fact>

@@ -107,7 +107,7 @@ Public Class ServiceTests
         Dim notes As String = IO.Path.Combine(Dir, "notes.rtf")
         IO.File.WriteAllText(notes, "{\rtf1\ansi Faster printing\par}")
         IO.File.WriteAllBytes(IO.Path.Combine(Dir, "installer.bin"), {77, 90, 0, 1, 2, 255})
-        Return Serve(8765, "python3", String.Join(" ", {"../../../../stubs/update-server.py", "8765", version, notes, IO.Path.Combine(Dir, "installer.bin")}))
+        Return Serve(8765, "python3", String.Join(" ", {IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/update-server.py"), "8765", version, notes, IO.Path.Combine(Dir, "installer.bin")}))
     End Function
 
     <Fact>
