@@ -46,7 +46,8 @@ Public Class DatabaseTests
     Public Sub ReadDatabaseRefusesBadFilesAndSkipsBadLines()
         Dim f As mainForm = StartMain(WriteDB("empty.db", {}, {}))
         Using a As New Answers()
-            dbName = WriteDB("version.db", {}, {}, version:="ten")
+            Dim badVersion As String = WriteDB("version.db", {}, {}, version:="ten")
+            dbName = badVersion
             Assert.False(ReadDatabase())
             dbName = WriteDB("margins.db", {"Brace|0|False|0|False"}, {}, margins:="1,2,x,4")
             Assert.True(ReadDatabase())
@@ -59,7 +60,7 @@ Public Class DatabaseTests
             Assert.Equal({"Implant"}, Names(f.lbMisc.Items))
             dbName = WriteDB("fees.db", {}, {"Knee scope|1500|0|0|2|1|"})
             Assert.False(ReadDatabase())
-            Assert.Equal({dbName.Replace("fees", "version") & " is not a valid cost database, please open or create one.", _
+            Assert.Equal({badVersion & " is not a valid cost database, please open or create one.", _
                           "Invalid value for margins, defaults used: 1,2,x,4", _
                           "Invalid misc fee, ignored.  Line = Brace" & ChrW(12) & "x" & ChrW(12) & "False" & ChrW(12) & "0" & ChrW(12) & "False", _
                           "Invalid procedure, ignored.  Line = Knee scope" & ChrW(12) & "0" & ChrW(12) & "0" & ChrW(12) & "0" & ChrW(12) & "2", _

@@ -6,7 +6,7 @@ Public MustInherit Class WindowTest
     Implements IDisposable
 
     Protected ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "daldania-tests")
-    Protected Shared ReadOnly Today As String = DateTime.Now.ToString
+    Protected Shared ReadOnly LastCheck As String = DateTime.Now.ToString
 
     ' Closes, and so fails the test on, a modal window that the test does not answer itself.
     Private ReadOnly unanswered As New Answers()
@@ -25,7 +25,7 @@ Public MustInherit Class WindowTest
                                     "MailUsername", "MailPassword", "FromAddress"}
             SaveSetting(name, "")
         Next
-        SaveSetting("lastCheck", Today)
+        SaveSetting("lastCheck", LastCheck)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
