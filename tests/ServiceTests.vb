@@ -32,6 +32,8 @@ Public Class ServiceTests
             SMTPServer = "127.0.0.1"
             PDFPrinter = "PDF"
             PDFFileName = IO.Path.Combine(Dir, "estimate.pdf")
+            mailUsername = "ann"
+            encPassword = FixString("s3cret")
             Using New Answers(Sub(w)
                                   Dim m As Email = w
                                   m.tbFromAddress.Text = "desk@clinic.example"
