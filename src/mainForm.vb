@@ -326,38 +326,39 @@ Public Class mainForm
     ' On OK the dialog's values become the program's; the database keeps what WriteDatabase
     ' writes, the settings the rest.
     Private Sub mnuPreferences_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPreferences.Click
-        Dim f As New Preferences
         Dim pf As printFormat
 
-        If f.ShowDialog() <> DialogResult.OK Then Exit Sub
-        printFont = f.newFont
-        boldFont = New Font(printFont.FontFamily, printFont.Size + 2, FontStyle.Bold)
-        leftMargin = Val(f.tbLeft.Text)
-        rightMargin = Val(f.tbRight.Text)
-        topMargin = Val(f.tbTop.Text)
-        bottomMargin = Val(f.tbBottom.Text)
-        If f.lbDateFormat.SelectedIndex <> -1 Then
-            defaultDateFormat = CType(f.lbDateFormat.SelectedItem, dateFormat).formatString
-        End If
-        If f.lbPrintFormat.SelectedIndex <> -1 Then
-            pf = f.lbPrintFormat.SelectedItem
-            printFunction = pf.fnc
-            defaultPrintFormat = pf.displayString
-        End If
-        headerText = f.rtbHeader
-        preBoilerText = f.rtbPreBoiler
-        postBoilerText = f.rtbPostBoiler
-        SMTPServer = f.tbSMTP.Text
-        PDFPrinter = f.cmbPrinters.Text
-        PDFFileName = f.tbPDFFilename.Text
-        mailUsername = f.tbUsername.Text
-        encPassword = FixString(f.tbPassword.Text)
-        SaveSetting("SMTPServer", SMTPServer)
-        SaveSetting("PDFPrinter", PDFPrinter)
-        SaveSetting("PDFFileName", PDFFileName)
-        SaveSetting("MailUsername", mailUsername)
-        SaveSetting("MailPassword", encPassword)
-        If dbName <> "" Then WriteDatabase(False)
+        Using f As New Preferences
+            If f.ShowDialog() <> DialogResult.OK Then Exit Sub
+            printFont = f.newFont
+            boldFont = New Font(printFont.FontFamily, printFont.Size + 2, FontStyle.Bold)
+            leftMargin = Val(f.tbLeft.Text)
+            rightMargin = Val(f.tbRight.Text)
+            topMargin = Val(f.tbTop.Text)
+            bottomMargin = Val(f.tbBottom.Text)
+            If f.lbDateFormat.SelectedIndex <> -1 Then
+                defaultDateFormat = CType(f.lbDateFormat.SelectedItem, dateFormat).formatString
+            End If
+            If f.lbPrintFormat.SelectedIndex <> -1 Then
+                pf = f.lbPrintFormat.SelectedItem
+                printFunction = pf.fnc
+                defaultPrintFormat = pf.displayString
+            End If
+            headerText = f.rtbHeader
+            preBoilerText = f.rtbPreBoiler
+            postBoilerText = f.rtbPostBoiler
+            SMTPServer = f.tbSMTP.Text
+            PDFPrinter = f.cmbPrinters.Text
+            PDFFileName = f.tbPDFFilename.Text
+            mailUsername = f.tbUsername.Text
+            encPassword = FixString(f.tbPassword.Text)
+            SaveSetting("SMTPServer", SMTPServer)
+            SaveSetting("PDFPrinter", PDFPrinter)
+            SaveSetting("PDFFileName", PDFFileName)
+            SaveSetting("MailUsername", mailUsername)
+            SaveSetting("MailPassword", encPassword)
+            If dbName <> "" Then WriteDatabase(False)
+        End Using
     End Sub
 #End Region
 
@@ -531,18 +532,18 @@ Public Class mainForm
 #Region "Email, Register, Updates"
     ' Prints the estimate to the PDF printer into the PDF file and sends that file.
     Private Sub mnuEmail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEmail.Click
-        Dim f As New Email
-
-        If f.ShowDialog() <> DialogResult.OK Then Exit Sub
-        FromAddress = f.tbFromAddress.Text
-        SaveSetting("FromAddress", FromAddress)
-        printDetailedFormat = False
-        pdEstimate.PrinterSettings.PrinterName = PDFPrinter
-        pdEstimate.PrinterSettings.PrintToFile = True
-        pdEstimate.PrinterSettings.PrintFileName = PDFFileName
-        pdEstimate.Print()
-        pdEstimate.PrinterSettings = New Printing.PrinterSettings
-        SendEmail(FromAddress, f.tbToAddress.Text, f.tbSubject.Text, f.tbMessage.Text)
+        Using f As New Email
+            If f.ShowDialog() <> DialogResult.OK Then Exit Sub
+            FromAddress = f.tbFromAddress.Text
+            SaveSetting("FromAddress", FromAddress)
+            printDetailedFormat = False
+            pdEstimate.PrinterSettings.PrinterName = PDFPrinter
+            pdEstimate.PrinterSettings.PrintToFile = True
+            pdEstimate.PrinterSettings.PrintFileName = PDFFileName
+            pdEstimate.Print()
+            pdEstimate.PrinterSettings = New Printing.PrinterSettings
+            SendEmail(FromAddress, f.tbToAddress.Text, f.tbSubject.Text, f.tbMessage.Text)
+        End Using
     End Sub
 
     Private Sub mnuRegister_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuRegister.Click

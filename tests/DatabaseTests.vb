@@ -193,4 +193,22 @@ Public Class DatabaseTests
         Assert.Equal("1", IO.File.ReadAllLines(fn)(1))
         Assert.False(DBModified)
     End Sub
+
+    ' Under Mono a dialog left to its finalizer after the main window has closed throws there,
+    ' so the program disposes a dialog once it has read it, even one that showed a message.
+    <Fact>
+    Public Sub DialogIsDisposedOnceRead()
+        Dim f As mainForm = StartMain(ClinicDB())
+        Dim p As Preferences = Nothing
+
+        Using a As New Answers(Sub(w)
+                                   p = w
+                                   p.tbUsername.Text = ""
+                                   p.OK_Button.PerformClick()
+                               End Sub, Answers.OK)
+            f.mnuPreferences.PerformClick()
+            Assert.Single(a.Messages)
+            Assert.True(p.IsDisposed)
+        End Using
+    End Sub
 End Class
