@@ -196,6 +196,10 @@ Module [Global]
             sw = New System.IO.StreamWriter(dbName)
             sw.WriteLine(dbVersion)
             sw.WriteLine(CDec(0))
+            ' No database read yet: the new one gets the printer's default margins.
+            If leftMargin = 0 AndAlso rightMargin = 0 AndAlso topMargin = 0 AndAlso bottomMargin = 0 Then
+                DefaultMargins()
+            End If
             WriteDBSettings(sw)
             sw.WriteLine(miscFeeHeader)
             sw.WriteLine(procedureHeader)
@@ -210,6 +214,14 @@ Module [Global]
         End Try
         Return True
     End Function
+    ' The printer's default margins, for a database that gives none.
+    Friend Sub DefaultMargins()
+        Dim dp As New Printing.PrintDocument
+        topMargin = dp.DefaultPageSettings.Margins.Top
+        bottomMargin = dp.DefaultPageSettings.Margins.Bottom
+        leftMargin = dp.DefaultPageSettings.Margins.Left
+        rightMargin = dp.DefaultPageSettings.Margins.Right
+    End Sub
     Friend Sub GetRTF(ByRef field As String, ByVal key As String)
         Dim rtf As New RichTextBox
         Dim v As String = GetSetting(key)
@@ -336,11 +348,7 @@ good:
             End If
 cont:
             If topMargin = -1 Then
-                Dim dp As New Printing.PrintDocument
-                topMargin = dp.DefaultPageSettings.Margins.Top
-                bottomMargin = dp.DefaultPageSettings.Margins.Bottom
-                leftMargin = dp.DefaultPageSettings.Margins.Left
-                rightMargin = dp.DefaultPageSettings.Margins.Right
+                DefaultMargins()
             End If
             defaultDateFormat = sr.ReadLine
             Dim fontName As String = sr.ReadLine
@@ -923,7 +931,7 @@ cont:
         For Each p In procedures
             miscCollection = New Collection
             sb = New System.Text.StringBuilder
-            Dim sfs() As String = p.miscFees.Split(ChrW(11))
+            Dim sfs() As String = Split(p.miscFees, ChrW(11))
             For Each tstr In sfs
                 If tstr <> "" Then
                     If miscFees.Contains(tstr) AndAlso Not miscCollection.Contains(tstr) Then

@@ -6,6 +6,8 @@ Public Class DatabaseTests
         Dim fn As String = IO.Path.Combine(Dir, "new.db")
         IO.File.Delete(fn)
         Dim f As mainForm
+        ' A first run: no database has given margins yet.
+        dbName = Nothing : leftMargin = 0 : rightMargin = 0 : topMargin = 0 : bottomMargin = 0
         Using New Answers()
             f = StartMain("")
         End Using
@@ -17,6 +19,8 @@ Public Class DatabaseTests
         Assert.Equal(fn, GetSetting("DBName"))
         Assert.Equal(Dir, GetSetting("LastDir"))
         Assert.True(f.mnuEditDB.Enabled)
+        Dim m As Printing.Margins = New Printing.PrintDocument().DefaultPageSettings.Margins
+        Assert.Equal(m.Left & "," & m.Right & "," & m.Top & "," & m.Bottom, IO.File.ReadAllLines(fn)(3))
         Assert.True(ReadDatabase())
         Assert.Equal(0, procedures.Count)
     End Sub
@@ -165,12 +169,16 @@ Public Class DatabaseTests
         registeredUser = True
         Dim fn As String = WriteDB("fix.db", {"Brace|120|False|0|False"}, {"Knee scope|1500|800|400|2|1|Brace;Gone;Brace"})
         Dim f As mainForm = StartMain(fn)
+        ' A procedure typed into Edit Procedures' grid without a click on its fee list has no fee string.
+        procedures.Add(New Procedure("Hand", 0, 0, 0, 0, 0, Nothing, False), "Hand")
         f.mnuFixDB.PerformClick()
         Assert.Equal("Brace", CType(procedures("Knee scope"), Procedure).miscFees)
+        Assert.Equal("", CType(procedures("Hand"), Procedure).miscFees)
         Assert.True(DBModified)
         Assert.True(WriteDatabase(False))
         Assert.Contains("Knee scope" & ChrW(12) & "1500" & ChrW(12) & "800" & ChrW(12) & "400" & ChrW(12) & "2" & ChrW(12) & "1" & ChrW(12) & "Brace", _
                         IO.File.ReadAllLines(fn))
+        Assert.Contains("Hand" & ChrW(12) & "0" & ChrW(12) & "0" & ChrW(12) & "0" & ChrW(12) & "0" & ChrW(12) & "0" & ChrW(12), IO.File.ReadAllLines(fn))
     End Sub
 
     <Fact>
