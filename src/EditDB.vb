@@ -70,8 +70,8 @@ Public Class EditDB
                 End If
 processing_done:
             Next
+            DBModified = True
         End If
-        DBModified = True
     End Sub
 
     Private Sub btnEditMisc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditMisc.Click
@@ -104,6 +104,7 @@ processing_done:
                     End If
                 End If
             Next
+            DBModified = True
         End If
 
         ' Rebuilt even when the editor was cancelled, so the list always mirrors miscFees.
@@ -112,7 +113,6 @@ processing_done:
             f = fv
             theForm.lbMisc.Items.Add(f)
         Next
-        DBModified = True
     End Sub
 
     Private Sub btnEditHourly_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditHourly.Click
@@ -200,9 +200,14 @@ processing_done:
                 End If
             End If
             SaveSetting("LastDir", System.IO.Path.GetDirectoryName(ofd.FileName))
+            Dim oldName As String = dbName
             dbName = ofd.FileName
-            ' The new file has no update level to compare yet, so the level check is skipped.
-            WriteDatabase(True, True)
+            ' The new file has no update level to compare yet, so the level check is skipped. A
+            ' failed write keeps the dialog open on the old database.
+            If Not WriteDatabase(True, True) Then
+                dbName = oldName
+                Exit Sub
+            End If
             SaveSetting("DBName", ofd.FileName)
             Me.Text = "Patient Evaluator " & System.IO.Path.GetFileNameWithoutExtension(dbName)
             ' The OK result lets FormClosed write the raised update level.

@@ -298,7 +298,7 @@ Module [Global]
                 Return False
             End If
             dbVer = CInt(tstr)
-            If dbVer <> dbVersion AndAlso dbVer < 7 Then
+            If dbVer > dbVersion OrElse dbVer < 7 Then
                 If dbVer > dbVersion Then
                     MsgBox("A newer version of PatientEstimator has modified the database.  " & _
                            "Please update this version of PatientEstimator.")
@@ -417,6 +417,7 @@ cont:
             Loop
             If tstr Is Nothing Then
                 MsgBox(verMsg)
+                Return False
             End If
         Catch ex As ApplicationException
             MsgBox(verMsg)
@@ -547,8 +548,8 @@ cont:
             If sw IsNot Nothing Then
                 sw.Close()
             End If
-            DBModified = False
         End Try
+        DBModified = False
 
         Return True
     End Function
@@ -778,13 +779,13 @@ cont:
             If mailUsername <> "" AndAlso encPassword <> "" Then
                 c.Credentials = New System.Net.NetworkCredential(mailUsername, FixString(encPassword))
             End If
-            Dim d As New System.Net.Mail.MailMessage(FromAddress, ToAddress)
-            d.Body = Body
-            d.Subject = Subject
-            a = New System.Net.Mail.Attachment(PDFFileName)
-            d.Attachments.Add(a)
-            c.Send(d)
-            d.Dispose()
+            Using d As New System.Net.Mail.MailMessage(FromAddress, ToAddress)
+                d.Body = Body
+                d.Subject = Subject
+                a = New System.Net.Mail.Attachment(PDFFileName)
+                d.Attachments.Add(a)
+                c.Send(d)
+            End Using
         Catch ex As Exception
             If ex.InnerException IsNot Nothing Then
                 LogError("SendEmail failed: " & ex.Message & vbCrLf & ex.InnerException.Message)
@@ -813,7 +814,7 @@ cont:
                     Return
                 End If
                 nextCheck = lastCheck.AddDays(CheckForUpdatesDays)
-                If DateTime.Compare(nextCheck, Date.Now) > 0 Then
+                If Not force AndAlso DateTime.Compare(nextCheck, Date.Now) > 0 Then
                     Return
                 End If
             Else
@@ -913,6 +914,8 @@ cont:
             bw.Close()
             br.Close()
         Catch ex As Exception
+            bw.Close()
+            If webp IsNot Nothing Then webp.Close()
             MsgBox("Error downloading PEInstall.exe: " & ex.Message & ex.StackTrace)
             Exit Sub
         End Try
@@ -981,7 +984,7 @@ cont:
             yPos += lineheight
         End If
         If Not mainForm.cbInOffice.Checked Then
-            If fenlevelCenter Then
+            If fenlevelCenter AndAlso selectedProcedures.Count > 0 Then
                 total += surgicalCenter1st - surgicalCenterAddl
             End If
             For Each p In selectedProcedures
@@ -1114,10 +1117,10 @@ cont:
             If Not theForm.cbInsurance.Checked Then
                 total = nights * overnightRate
             Else
-                total = (nights - 1) * overnightRate
+                total = Math.Max(nights - 1, 0) * overnightRate
             End If
 
-            If fenlevelCenter Then
+            If fenlevelCenter AndAlso selectedProcedures.Count > 0 Then
                 total += surgicalCenter1st - surgicalCenterAddl
             End If
             For Each p In selectedProcedures
@@ -1394,10 +1397,10 @@ cont:
     Friend Sub WriteFee(ByVal s As String, ByVal d As Decimal, ByVal lm As Single, ByVal f As Font)
         Dim sf As String = d.ToString("$##,##0")
         Dim lineheight As Single = f.GetHeight(ev.Graphics)
-        Dim moneystart As Single = 700 - ev.Graphics.MeasureString(sf, printFont).Width
+        Dim moneystart As Single = 700 - ev.Graphics.MeasureString(sf, f).Width
         Dim c As New Drawing.RectangleF(ev.MarginBounds.Left, yPos, ev.MarginBounds.Right - ev.MarginBounds.Left, lineheight)
-        ev.Graphics.DrawString(s, printFont, Brushes.Black, lm, yPos)
-        ev.Graphics.DrawString(sf, printFont, Brushes.Black, moneystart, yPos)
+        ev.Graphics.DrawString(s, f, Brushes.Black, lm, yPos)
+        ev.Graphics.DrawString(sf, f, Brushes.Black, moneystart, yPos)
         yPos += lineheight
     End Sub
     Friend Sub WriteHours(ByVal s As String, ByVal d As Decimal, ByVal lm As Single, ByVal f As Font)
@@ -1456,7 +1459,7 @@ cont:
             AnesthesiaCost = 0
             overnightStay = 0
             MiscCost = GetAdditional(1) + GetAdditional(2)
-            If fenlevelCenter Then
+            If fenlevelCenter AndAlso selectedProcedures.Count > 0 AndAlso Not mainForm.cbInOffice.Checked Then
                 ORCost = surgicalCenter1st - surgicalCenterAddl
             End If
             For Each p In selectedProcedures

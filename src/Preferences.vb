@@ -82,11 +82,11 @@ Public Class Preferences
             cmbPrinters.Items.Add(prnS.Item(i))
         Next
         ' The saved PDFPrinter wins if it is installed. Otherwise the last printer whose name
-        ' contains "PDF" is chosen, or index 0 if none does.
+        ' contains "PDF" is chosen, or index 0 if none does, or none when no printer is installed.
         If PDFPrinterToSet <> -1 Then
             cmbPrinters.SelectedIndex = PDFPrinterToSet
         Else
-            cmbPrinters.SelectedIndex = pdfPrinterIndex
+            cmbPrinters.SelectedIndex = Math.Min(pdfPrinterIndex, cmbPrinters.Items.Count - 1)
         End If
         prnS = Nothing
     End Sub

@@ -150,7 +150,7 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub SaveIsRefusedWhenAnotherCopyRaisedTheLevel()
+    Public Sub FailedSaveKeepsTheFileAndTheChangesUnsaved()
         Dim fn As String = ClinicDB()
         StartMain(fn)
         Dim lines() As String = IO.File.ReadAllLines(fn)
@@ -162,6 +162,13 @@ Public Class DatabaseTests
             Assert.StartsWith("Another copy of PatientEstimator has modified the database.", a.Messages(0))
         End Using
         Assert.Equal(lines, IO.File.ReadAllLines(fn))
+        ' A write that fails leaves the changes to be saved on closing.
+        DBModified = True
+        Using a As New Answers(), held As New IO.FileStream(ClinicDB(), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            Assert.False(WriteDatabase(False))
+            Assert.StartsWith("Error writing out ", a.Messages.Single)
+        End Using
+        Assert.True(DBModified)
     End Sub
 
     <Fact>

@@ -46,6 +46,20 @@ Public Class EstimateTests
         Assert.Equal("$5,680", f.lblTotal.Text)
     End Sub
 
+    ' /G: the surgical center charges its first hour, less the additional rate, and the
+    ' additional rate for each hour of anesthesia, only for a surgery that is not in office.
+    <Fact>
+    Public Sub SurgicalCenterIsChargedOnlyForASurgery()
+        fenlevelCenter = True
+        Dim f As mainForm = StartMain(WriteDB("center.db", {}, {"Knee scope|0|0|0|2|0|"}, "250|1000|400|300|150|600"))
+
+        Assert.Equal({"", "", "", "", "", ""}, Totals(f))
+        Pick(f.lbProcedures, "Knee scope")
+        Assert.Equal("$1,400", f.lblOR.Text)
+        f.cbInOffice.Checked = True
+        Assert.Equal({"", "", "", "", "", ""}, Totals(f))
+    End Sub
+
     <Fact>
     Public Sub ProcedureFeesLeaveWithTheirProcedure()
         Dim f As mainForm = StartMain(ClinicDB())

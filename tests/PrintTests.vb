@@ -130,6 +130,10 @@ Public Class PrintTests
         Assert.Matches("Hand @2 hours +\$500", page)
         Assert.Matches("Discount @ 10% +\$200", page)
         Assert.Matches("Total Estimate +\$5,620", page)
+        ' Secondary to insurance with no night: one night less is none, not a night taken off.
+        f.lbProcedures.SetSelected(0, False)
+        f.cbInsurance.Checked = True
+        Assert.Matches("Outpatient Surgery Center fee +\$300", Printed(Sub() f.mnuQuickPrint.PerformClick()))
     End Sub
 
     <Fact>

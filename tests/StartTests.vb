@@ -42,5 +42,19 @@ Public Class StartTests
             Assert.True(f.Visible, f.Name)
             f.Close()
         Next
+        ' With no printer installed Preferences opens all the same, with none chosen.
+        Run("lpadmin", "-x PDF")
+        Try
+            Using a As New Answers(Sub(w)
+                                       Assert.Equal(-1, CType(w, Preferences).cmbPrinters.SelectedIndex)
+                                       w.Close()
+                                   End Sub)
+                Call New Preferences().ShowDialog()
+                Assert.Equal({"Preferences"}, a.Windows)
+            End Using
+        Finally
+            Run("lpadmin", "-p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd")
+            Run("lpadmin", "-d PDF")
+        End Try
     End Sub
 End Class
