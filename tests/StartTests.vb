@@ -43,10 +43,11 @@ Public Class StartTests
             f.Close()
         Next
         ' With no printer installed Preferences opens all the same, with none chosen.
+        Dim chosen As Integer = 0
         Run("lpadmin", "-x PDF")
         Try
             Using a As New Answers(Sub(w)
-                                       Assert.Equal(-1, CType(w, Preferences).cmbPrinters.SelectedIndex)
+                                       chosen = CType(w, Preferences).cmbPrinters.SelectedIndex
                                        w.Close()
                                    End Sub)
                 Call New Preferences().ShowDialog()
@@ -56,5 +57,6 @@ Public Class StartTests
             Run("lpadmin", "-p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd")
             Run("lpadmin", "-d PDF")
         End Try
+        Assert.Equal(-1, chosen)
     End Sub
 End Class
