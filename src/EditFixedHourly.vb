@@ -1,6 +1,6 @@
 Public Class EditFixedHourly
 
-    Private Sub EditAnesthesia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EditFixedHourly_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Format drops cents and rounds, so 1234.6 shows as "$1,235".
         tbRate.Text = anesthesiaHourlyRate.ToString("$#,##0")
         tbSurgeonHourly.Text = surgeonHourlyRate.ToString("$#,##0")

@@ -2,7 +2,7 @@ Option Compare Text
 
 Public Class EditProcedures
 
-    Private Sub EditDB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EditProcedures_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim proc As Procedure
         ' Seven slots, one per grid column in designer order.
         Dim thisRow(6) As Object
