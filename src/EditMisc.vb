@@ -8,10 +8,10 @@ Public Class EditMisc
         Dim iMF As Integer
 
         ' A stored size of 100 or less counts as unset, so the designer size stays.
-        If (editMiscWidth > 100) AndAlso (editMiscHeight > 100) Then
+        If (EditMiscWidth > 100) AndAlso (EditMiscHeight > 100) Then
             ' form size settings (optional)
-            Me.Width = editMiscWidth
-            Me.Height = editMiscHeight
+            Me.Width = EditMiscWidth
+            Me.Height = EditMiscHeight
         End If
 
         For Each mf As MiscFee In miscFees
@@ -37,8 +37,8 @@ Public Class EditMisc
 
     Private Sub EditMisc_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' cache the form size and save it as a setting
-        editMiscWidth = Me.Width
-        editMiscHeight = Me.Height
+        EditMiscWidth = Me.Width
+        EditMiscHeight = Me.Height
         SaveSetting("EditMiscWidth", Me.Width.ToString)
         SaveSetting("EditMiscHeight", Me.Height.ToString)
     End Sub

@@ -6,7 +6,7 @@ Public Class EditProcedures
         Dim proc As Procedure
         ' Seven slots, one per grid column in designer order.
         Dim thisRow(6) As Object
-        Dim miscFee As MiscFee
+        Dim mf As MiscFee
 
         For Each proc In procedures
 
@@ -33,8 +33,8 @@ Public Class EditProcedures
 
         dgvProcedures.Sort(dgvProcedures.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
 
-        For Each miscFee In miscFees
-            lbMisc.Items.Add(miscFee)
+        For Each mf In miscFees
+            lbMisc.Items.Add(mf)
         Next
 
         ' Called with Nothing arguments so the list box shows the fees of the row that is current
@@ -78,19 +78,19 @@ Public Class EditProcedures
 
     Private Sub lbMisc_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbMisc.LostFocus
         Dim mf As MiscFee
-        Dim selectedMiscFees As New String("")
+        Dim feeNames As String = ""
 
         If dgvProcedures.CurrentRow IsNot Nothing Then
 
             For Each mf In lbMisc.SelectedItems
-                selectedMiscFees &= mf.name & Chr(11)
+                feeNames &= mf.name & Chr(11)
             Next
-            If selectedMiscFees IsNot Nothing AndAlso selectedMiscFees.Length > 1 Then
+            If feeNames IsNot Nothing AndAlso feeNames.Length > 1 Then
                 ' Drops the trailing Chr(11) separator. With nothing selected, an empty string is
                 ' stored.
-                selectedMiscFees = selectedMiscFees.Substring(0, selectedMiscFees.Length - 1)
+                feeNames = feeNames.Substring(0, feeNames.Length - 1)
             End If
-            dgvProcedures.CurrentRow.Cells(6).Value = selectedMiscFees
+            dgvProcedures.CurrentRow.Cells(6).Value = feeNames
         End If
     End Sub
 
