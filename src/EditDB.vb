@@ -61,10 +61,10 @@ Public Class EditDB
                     myProc = New Procedure(CType(r.Cells(0).Value, String), CType(r.Cells(1).Value, Decimal), CType(r.Cells(2).Value, Decimal), CType(r.Cells(3).Value, Decimal), CType(r.Cells(4).Value, Decimal), CType(r.Cells(5).Value, Integer), CType(r.Cells(6).Value, String), False)
                     ' Collection keys ignore case, so "Knee" and "knee" clash. The first row is
                     ' kept.
-                    If procedures.Contains(myProc.Name) Then
-                        MsgBox("Each procedure must have a unique name.  " & myProc.Name & " is not unique, ignored.")
+                    If procedures.Contains(myProc.name) Then
+                        MsgBox("Each procedure must have a unique name.  " & myProc.name & " is not unique, ignored.")
                     Else
-                        procedures.Add(myProc, myProc.Name)
+                        procedures.Add(myProc, myProc.name)
                         theForm.lbProcedures.Items.Add(myProc)
                     End If
                 End If
@@ -78,7 +78,6 @@ processing_done:
         Dim editMisc As New EditMisc
         Dim r As DataGridViewRow
         Dim f As MiscFee
-        Dim fv As MiscFee
         If selectedProcedures.Count > 0 OrElse selectedMiscFees.Count > 0 Then
             MsgBox("Changes to the database will not be reflected in the current estimate.")
         End If
@@ -109,8 +108,7 @@ processing_done:
 
         ' Rebuilt even when the editor was cancelled, so the list always mirrors miscFees.
         theForm.lbMisc.Items.Clear()
-        For Each fv In miscFees
-            f = fv
+        For Each f In miscFees
             theForm.lbMisc.Items.Add(f)
         Next
     End Sub
