@@ -873,7 +873,7 @@ cont:
     Friend Sub InstallUpdates()
         Dim MyFile As String, bw As IO.BinaryWriter
         Dim outFile As System.IO.FileStream
-        Dim StartInfo As New Process
+        Dim installer As New Process
         Dim MyPath As String
         Dim webr As System.Net.WebRequest
         Dim webp As System.Net.WebResponse
@@ -919,9 +919,9 @@ cont:
             MsgBox("Error downloading PEInstall.exe: " & ex.Message & ex.StackTrace)
             Exit Sub
         End Try
-        StartInfo.StartInfo.FileName = MyPath + MyFile
-        StartInfo.StartInfo.CreateNoWindow = False
-        StartInfo.Start()
+        installer.StartInfo.FileName = MyPath + MyFile
+        installer.StartInfo.CreateNoWindow = False
+        installer.Start()
         mainForm.Close()
     End Sub
     Friend Sub FixDB()
