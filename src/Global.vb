@@ -1398,7 +1398,6 @@ cont:
         Dim sf As String = d.ToString("$##,##0")
         Dim lineheight As Single = f.GetHeight(ev.Graphics)
         Dim moneystart As Single = 700 - ev.Graphics.MeasureString(sf, f).Width
-        Dim c As New Drawing.RectangleF(ev.MarginBounds.Left, yPos, ev.MarginBounds.Right - ev.MarginBounds.Left, lineheight)
         ev.Graphics.DrawString(s, f, Brushes.Black, lm, yPos)
         ev.Graphics.DrawString(sf, f, Brushes.Black, moneystart, yPos)
         yPos += lineheight
@@ -1407,7 +1406,6 @@ cont:
         Dim sf As String = d.ToString("##.00")
         Dim lineheight As Single = f.GetHeight(ev.Graphics)
         Dim moneystart As Single = 700 - ev.Graphics.MeasureString(sf, printFont).Width
-        Dim c As New Drawing.RectangleF(ev.MarginBounds.Left, yPos, ev.MarginBounds.Right - ev.MarginBounds.Left, lineheight)
         ev.Graphics.DrawString(s, printFont, Brushes.Black, lm, yPos)
         ev.Graphics.DrawString(sf, printFont, Brushes.Black, moneystart, yPos)
         yPos += lineheight
