@@ -1448,7 +1448,7 @@ cont:
         End If
     End Function
     Friend Sub PriceIt()
-        Dim p, ors, tempp As Procedure
+        Dim p, ors, longestStay As Procedure
         Dim mf As MiscFee
 
         If formLoaded Then
@@ -1471,8 +1471,8 @@ cont:
                             ors = p
                         End If
                     End If
-                    If p.overnightStay > tempp.overnightStay Then
-                        tempp = p
+                    If p.overnightStay > longestStay.overnightStay Then
+                        longestStay = p
                     End If
                 End If
             Next
@@ -1485,8 +1485,8 @@ cont:
                 End If
             Next
             If Not mainForm.cbInOffice.Checked Then
-                If mainForm.cbInsurance.Checked AndAlso tempp.overnightStay > 0 Then
-                    tempp.overnightStay -= 1
+                If mainForm.cbInsurance.Checked AndAlso longestStay.overnightStay > 0 Then
+                    longestStay.overnightStay -= 1
                 End If
                 If Not mainForm.cbInsurance.Checked Then
                     ORCost = ORCost - ors.ORSecondary + ors.ORPrimary
@@ -1498,7 +1498,7 @@ cont:
                         AnesthesiaCost = anesthesiaHourlyRate * hoursOfAnesthesia
                     End If
                 End If
-                overnightStay = tempp.overnightStay * overnightRate
+                overnightStay = longestStay.overnightStay * overnightRate
             End If
             If procedureCost = 0 Then
                 mainForm.lblProcedures.Text = ""
@@ -1523,7 +1523,7 @@ cont:
             If overnightStay = 0 Then
                 mainForm.lblOvernight.Text = ""
             Else
-                mainForm.lblOvernight.Text = (overnightStay).ToString("$##,###")
+                mainForm.lblOvernight.Text = overnightStay.ToString("$##,###")
             End If
             If procedureCost + MiscCost + ORCost + AnesthesiaCost + overnightStay = 0 Then
                 mainForm.lblTotal.Text = ""
