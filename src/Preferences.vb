@@ -17,9 +17,8 @@ Public Class Preferences
             tbPDFFilename.Text = ""
             Me.DialogResult = Windows.Forms.DialogResult.None
         End If
-        If CheckMargin(tbBottom) = True AndAlso CheckMargin(tbLeft) = True AndAlso _
-           CheckMargin(tbTop) = True AndAlso CheckMargin(tbRight) = True Then
-        Else
+        If Not (CheckMargin(tbBottom) AndAlso CheckMargin(tbLeft) AndAlso _
+                CheckMargin(tbTop) AndAlso CheckMargin(tbRight)) Then
             MsgBox("All margins must be numeric.")
             Me.DialogResult = Windows.Forms.DialogResult.None
         End If
@@ -88,7 +87,6 @@ Public Class Preferences
         Else
             cmbPrinters.SelectedIndex = Math.Min(pdfPrinterIndex, cmbPrinters.Items.Count - 1)
         End If
-        prnS = Nothing
     End Sub
 
 
