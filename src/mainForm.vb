@@ -159,11 +159,11 @@ Public Class mainForm
     End Sub
 
     Private Function AskHours(ByVal name As String, ByRef hours As Decimal) As Boolean
-        Dim f As New MFHourly
-
-        f.lblMF.Text = name
-        If f.ShowDialog() <> DialogResult.OK Then Return False
-        hours = CDec(f.tbHours.Text)
+        Using f As New MFHourly
+            f.lblMF.Text = name
+            If f.ShowDialog() <> DialogResult.OK Then Return False
+            hours = CDec(f.tbHours.Text)
+        End Using
         Return True
     End Function
 
@@ -243,38 +243,39 @@ Public Class mainForm
 
     ' On OK the grids' values become the estimate's, in the selected lists and their list items.
     Private Sub mnuModifyEstimate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuModifyEstimate.Click
-        Dim f As New ModifyEstimate
         Dim r As DataGridViewRow
         Dim p As Procedure
         Dim mf As MiscFee
         Dim newSelection As New Collection
 
-        If f.ShowDialog() <> DialogResult.OK Then Exit Sub
-        inLBChange = True
-        For Each p In selectedProcedures
-            For Each r In f.dgvProcedures.Rows
-                If CStr(r.Cells(0).Value) = p.name Then
-                    p.surgeonFee = CDec(r.Cells(1).Value)
-                    p.ORPrimary = CDec(r.Cells(2).Value)
-                    p.ORSecondary = CDec(r.Cells(3).Value)
-                    p.anesthesiaHours = CDec(r.Cells(4).Value)
-                    p.overnightStay = CInt(r.Cells(5).Value)
-                End If
+        Using f As New ModifyEstimate
+            If f.ShowDialog() <> DialogResult.OK Then Exit Sub
+            inLBChange = True
+            For Each p In selectedProcedures
+                For Each r In f.dgvProcedures.Rows
+                    If CStr(r.Cells(0).Value) = p.name Then
+                        p.surgeonFee = CDec(r.Cells(1).Value)
+                        p.ORPrimary = CDec(r.Cells(2).Value)
+                        p.ORSecondary = CDec(r.Cells(3).Value)
+                        p.anesthesiaHours = CDec(r.Cells(4).Value)
+                        p.overnightStay = CInt(r.Cells(5).Value)
+                    End If
+                Next
+                newSelection.Add(p, p.name)
+                ReplaceItem(lbProcedures, p)
             Next
-            newSelection.Add(p, p.name)
-            ReplaceItem(lbProcedures, p)
-        Next
-        selectedProcedures = newSelection
-        newSelection = New Collection
-        For Each mf In selectedMiscFees
-            For Each r In f.dgvMisc.Rows
-                If CStr(r.Cells(0).Value) = mf.name Then mf.fee = CDec(r.Cells(1).Value)
+            selectedProcedures = newSelection
+            newSelection = New Collection
+            For Each mf In selectedMiscFees
+                For Each r In f.dgvMisc.Rows
+                    If CStr(r.Cells(0).Value) = mf.name Then mf.fee = CDec(r.Cells(1).Value)
+                Next
+                newSelection.Add(mf, mf.name)
+                ReplaceItem(lbMisc, mf)
             Next
-            newSelection.Add(mf, mf.name)
-            ReplaceItem(lbMisc, mf)
-        Next
-        selectedMiscFees = newSelection
-        inLBChange = False
+            selectedMiscFees = newSelection
+            inLBChange = False
+        End Using
         PriceIt()
     End Sub
 #End Region
@@ -311,9 +312,9 @@ Public Class mainForm
     End Sub
 
     Private Sub mnuEditDB_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditDB.Click
-        Dim f As New EditDB
-
-        f.ShowDialog()
+        Using f As New EditDB
+            f.ShowDialog()
+        End Using
         PriceIt()
     End Sub
 
@@ -518,12 +519,13 @@ Public Class mainForm
     End Sub
 
     Private Sub mnuPrintPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPrintPreview.Click
-        Dim ppd As New PrintPreviewDialog
         Dim controller As Printing.PrintController = pdEstimate.PrintController
 
         printDetailedFormat = False
-        ppd.Document = pdEstimate
-        ppd.ShowDialog()
+        Using ppd As New PrintPreviewDialog
+            ppd.Document = pdEstimate
+            ppd.ShowDialog()
+        End Using
         ' Mono's preview leaves its own controller on the document, and a print would go to it.
         pdEstimate.PrintController = controller
     End Sub
@@ -547,18 +549,18 @@ Public Class mainForm
     End Sub
 
     Private Sub mnuRegister_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuRegister.Click
-        Dim f As New Register
-
-        If f.ShowDialog() <> DialogResult.OK Then Exit Sub
-        If CheckRegistration(f.tbUserName.Text, f.tbRegistrationKey.Text) Then
-            userName = f.tbUserName.Text
-            SaveSetting("UserName", userName)
-            SaveSetting("RegKey", f.tbRegistrationKey.Text)
-            Text = "Registered user: " & userName & ", Database: " & IO.Path.GetFileNameWithoutExtension(dbName)
-            EnableMenus(mnuEditDB.Enabled)
-        Else
-            MsgBox("The name and registration key do not match.  Please check them and try again.")
-        End If
+        Using f As New Register
+            If f.ShowDialog() <> DialogResult.OK Then Exit Sub
+            If CheckRegistration(f.tbUserName.Text, f.tbRegistrationKey.Text) Then
+                userName = f.tbUserName.Text
+                SaveSetting("UserName", userName)
+                SaveSetting("RegKey", f.tbRegistrationKey.Text)
+                Text = "Registered user: " & userName & ", Database: " & IO.Path.GetFileNameWithoutExtension(dbName)
+                EnableMenus(mnuEditDB.Enabled)
+            Else
+                MsgBox("The name and registration key do not match.  Please check them and try again.")
+            End If
+        End Using
     End Sub
 
     Private Sub mnuCheckForUpdates_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCheckForUpdates.Click
